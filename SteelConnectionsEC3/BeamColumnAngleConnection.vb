@@ -1,7 +1,7 @@
 Namespace SteelConnectionsEC3
 
     Public Class BeamColumnAngleConnection
-        Public LeftConnectionAlso, AboutCoumnMajorAxis, WeldedOnBeamRight, OnlyOneAnglePerConnection As Boolean
+        Public LeftConnectionAlso, AboutColumnMajorAxis, WeldedOnBeamRight, OnlyOneAnglePerConnection As Boolean
         Public PlateOnBeamRight, PlateOnColumnRight As SingleBoltedPlate, aRight As Double
         Public BeamRight, Column As HSection, BeamSteel As SteelGrade
         Public LoadCasesRight As New List(Of LoadCase), Results As New List(Of BeamColumnAngleConnectionResults)
@@ -16,7 +16,7 @@ Namespace SteelConnectionsEC3
         Public Sub Calculate()
             Results.Clear()
             Dim pb = PlateOnBeamRight, pc = PlateOnColumnRight, na = If(OnlyOneAnglePerConnection, 1, 2)
-            Dim wall = If(AboutCoumnMajorAxis, Column.tf, Column.tw), e = pb.ex1 + (pb.BoltColumns - 1) * pb.px / 2
+            Dim wall = If(AboutColumnMajorAxis, Column.tf, Column.tw), e = pb.ex1 + (pb.BoltColumns - 1) * pb.px / 2
             For Each lc In LoadCasesRight
                 Dim V = lc.V, N = lc.N
                 Results.Add(New BeamColumnAngleConnectionResults With {

@@ -81,7 +81,7 @@ Public Class Form1
         con.PlateOnBeamRight = plate1
         con.PlateOnColumnRight = plate1
         con.aRight = 5
-        con.AboutCoumnMajorAxis = True
+        con.AboutColumnMajorAxis = True
         con.BeamSteel = New SteelGrade(SteelGrade.Grade.S235)
         con.BeamRight = New HSection(False, "", 200, 160, 6, 5, 9)
         con.BeamRight.CalculateAllData(78.5, 1)

@@ -28,7 +28,7 @@ Public Class ConnectionTests
 
     Shared Function Angle(edge As Double) As BeamColumnAngleConnection
         Dim plate1 = Plate(200, 300, 10, edge, edge, 2, 2, New Bolts(Bolts.Type.M16, Bolts.Grade.B_5_6, False))
-        Angle = New BeamColumnAngleConnection With {.PlateOnBeamRight = plate1, .PlateOnColumnRight = plate1, .aRight = 5, .AboutCoumnMajorAxis = True,
+        Angle = New BeamColumnAngleConnection With {.PlateOnBeamRight = plate1, .PlateOnColumnRight = plate1, .aRight = 5, .AboutColumnMajorAxis = True,
             .BeamSteel = S235, .BeamRight = Section(200, 160, 6, 5, 9), .Column = Section(300, 200, 10, 8, 21), .WeldedOnBeamRight = True, .OnlyOneAnglePerConnection = True}
         Angle.LoadCasesRight.Add(New LoadCase("", 0, 50, 0))
     End Function
