@@ -279,12 +279,12 @@ Public Class Form1
         con.MEd0 = 5000
 
 
-        Dim dbraceCHS2 As New Sections.CHS("Brace", 130, 4)
-        dbraceCHS2.CalculateAllData(78.5, 1)
-        Dim bvwp As Boolean = con.AxialResistance_Type1(dbraceCHS2, 30, 15, New SteelGrade(SteelGrade.Grade.S235))
+        Dim brace As New CHS("Brace", 130, 4)
+        brace.CalculateAllData(78.5, 1)
+        Dim axialResistanceOK As Boolean = con.AxialResistance_Type1(brace, 30, 15, New SteelGrade(SteelGrade.Grade.S235))
         ' Read only after AxialResistance_Type1 has been called with the brace, chord loads and
         ' steel grade.
-        Dim gk03 As Boolean = con.GeometryRangeOfValidity_OK
+        Dim geometryOK As Boolean = con.GeometryRangeOfValidity_OK
 
     End Sub
 End Class
