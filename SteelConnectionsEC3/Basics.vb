@@ -104,6 +104,11 @@ Namespace SteelConnectionsEC3
             End Get
         End Property
 
+        ' From the ex1 edge to the bolt group's centre.
+        Friend Function CentreFromEx1() As Double
+            Return ex1 + (BoltColumns - 1) * px / 2
+        End Function
+
         Private Function Pitches() As Double()
             Return {If(BoltColumns > 1, px, Inf), If(BoltRows > 1, py, Inf)}
         End Function

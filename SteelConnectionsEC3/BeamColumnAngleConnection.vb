@@ -16,7 +16,7 @@ Namespace SteelConnectionsEC3
         Public Sub Calculate()
             Results.Clear()
             Dim pb = PlateOnBeamRight, pc = PlateOnColumnRight, na = If(OnlyOneAnglePerConnection, 1, 2)
-            Dim wall = If(AboutColumnMajorAxis, Column.tf, Column.tw), e = pb.ex1 + (pb.BoltColumns - 1) * pb.px / 2
+            Dim wall = If(AboutColumnMajorAxis, Column.tf, Column.tw), e = pb.CentreFromEx1()
             For Each lc In LoadCasesRight
                 Dim V = lc.V, N = lc.N
                 Results.Add(New BeamColumnAngleConnectionResults With {

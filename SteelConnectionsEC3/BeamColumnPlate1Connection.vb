@@ -14,7 +14,7 @@ Namespace SteelConnectionsEC3
         Public Sub Calculate()
             Results.Clear()
             ' e: from the weld to the bolt group's centre.
-            Dim p = Plate, e = p.ex1 + (p.BoltColumns - 1) * p.px / 2
+            Dim p = Plate, e = p.CentreFromEx1()
             Dim wall = If(AboutColumnMajorAxis, Column.tf, Column.tw)
             For Each lc In LoadCases
                 Dim V = lc.V, F = p.BoltForce(V, lc.N, e)

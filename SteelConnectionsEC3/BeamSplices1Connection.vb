@@ -16,7 +16,7 @@ Namespace SteelConnectionsEC3
             Results.Clear()
             Dim f = FlangeHalfPlate, w = WebHalfPlate, af = Beam.b * Beam.tf
             ' e: from the beams' joint to the web bolt group's centre.
-            Dim e = gap / 2 + w.ex1 + (w.BoltColumns - 1) * w.px / 2
+            Dim e = gap / 2 + w.CentreFromEx1()
             For Each lc In LoadCases
                 ' Ff: the force in one flange; Nw: the web's share of N.
                 Dim V = lc.V, Ff = Abs(lc.M) / (Beam.h - Beam.tf) + Abs(lc.N) * af / Beam.A, Nw = lc.N * (Beam.A - 2 * af) / Beam.A
